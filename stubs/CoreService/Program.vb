@@ -1,0 +1,24 @@
+' STAND-IN for the Velvalin Core server, which can't be had here: hosts ICoreService on the address in
+' this program's .config (NetTcpBinding, security None), with data seeded from a plain file beside it. Stops on Enter or when killed.
+Imports System.Configuration
+Imports System.IO
+Imports System.ServiceModel
+Imports RenleTro.Velvalin.Core
+
+Module Program
+
+    Sub Main(args As String())
+        Dim seedFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("SeedFile"))
+        Using host As New ServiceHost(New CoreService(seedFile))
+            host.AddServiceEndpoint(GetType(ICoreService), New NetTcpBinding(SecurityMode.None), ConfigurationManager.AppSettings("Address"))
+            host.Open()
+            Console.WriteLine("Velvalin Core stand-in listening on {0}", ConfigurationManager.AppSettings("Address"))
+            If Console.IsInputRedirected Then
+                Threading.Thread.Sleep(Threading.Timeout.Infinite)
+            End If
+            Console.ReadLine()
+            host.Abort()
+        End Using
+    End Sub
+
+End Module
