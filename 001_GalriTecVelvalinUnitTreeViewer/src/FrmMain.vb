@@ -72,6 +72,8 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
         Try
             ActivityLogger.Log("GalriTec.Velvalin.UI.OUTPUT.exe Started")
+            If Not EventLog.SourceExists(EVENTLOGGER_SOURCE) Then EventLog.CreateEventSource(EVENTLOGGER_SOURCE, EVENTLOGGER_LOGNAME)
+            elog = New EventLog(EVENTLOGGER_LOGNAME) With {.Source = EVENTLOGGER_SOURCE}
             If App.Configuration.VerboseLoggingEnabled Then
                 AppLogger.Add(New FileLogger(LogLevel.Dev))
             Else
@@ -180,10 +182,11 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
     Protected Sub RestoreWindowState()
 
         Try
-            App.Configuration.Write()
+            If Not App.Configuration.Bounds.IsEmpty Then Me.Bounds = App.Configuration.Bounds
+            Me.WindowState = App.Configuration.WindowState
         Catch ex As Exception
             'Just dont restore anything!
-            AppLogger.LogMsg(LogLevel.Normal, "Error Writing Window State from Config: {0}", ex)
+            AppLogger.LogMsg(LogLevel.Normal, "Error Reading Window State from Config: {0}", ex)
         End Try
     End Sub
 
@@ -434,6 +437,7 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
                 Me.BeginInvoke(New PrinterControl.StatusChangeDelegate(AddressOf PrinterControl_StatusChange), New Object() {pc, thisState})
                 Return
             End If
+            UpdateLabelPrinterStatus(thisState)
 
 
             ' The core client is (re)started every time the printer reaches Idle or PrintingLabel.
@@ -986,15 +990,15 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
     End Sub
 
     ''' <summary>
-    ''' A left click on a node whose text starts with 5 or 6 digits opens that ticket. Other clicks
-    ''' and texts are ignored.
+    ''' A left click on a node whose key (its unit number) starts with 5 or 6 digits opens that ticket.
+    ''' Other clicks and keys are ignored.
     ''' </summary>
     Private Sub treeUnitRelationships_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles treeUnitRelationships.NodeMouseClick
         If e.Button = MouseButtons.Left Then
             ' NodeMouseClick also fires on the rest of the row, such as the expand glyph. Only a
             ' click inside the node's label opens a ticket.
             If e.Node.Bounds.Contains(e.Location) Then
-                Dim nodeText = e.Node.Text
+                Dim nodeText = e.Node.Name
 
                 ' Pattern to match a series of digits (5 or 6) at the start of the string
                 Dim rgx As New Regex("^\d{5,6}")

@@ -214,11 +214,11 @@ Public Class FrmOptions
 		End If
 	End Function
 
-	Private Function FindControl(pControl As Windows.Forms.Control, pControlName As String) As Windows.Forms.Control
-		Dim ReturnCtrl As Windows.Forms.Control
+	Private Function FindControl(pControl As System.Windows.Forms.Control, pControlName As String) As System.Windows.Forms.Control
+		Dim ReturnCtrl As System.Windows.Forms.Control
 
 		'Search current level
-		For Each iControl As Windows.Forms.Control In pControl.Controls
+		For Each iControl As System.Windows.Forms.Control In pControl.Controls
 			' The current level is searched first, then each child in depth-first order. The first
 			' control with a matching name wins.
 			If iControl.Name = pControlName Then
@@ -226,7 +226,7 @@ Public Class FrmOptions
 			End If
 		Next
 
-		For Each iControl As Windows.Forms.Control In pControl.Controls
+		For Each iControl As System.Windows.Forms.Control In pControl.Controls
 			ReturnCtrl = FindControl(iControl, pControlName)
 			If ReturnCtrl IsNot Nothing Then
 				Return ReturnCtrl
