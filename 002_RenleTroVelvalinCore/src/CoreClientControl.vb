@@ -65,8 +65,7 @@ Public Class CoreClientControl
                 mClient.StationLogOff(mAuthToken)
             Catch ex As Exception
             End Try
-            ' Closing a duplex client can hang under Mono, so it is aborted.
-            mClient.Abort()
+            AbortQuietly(mClient)
             mClient = Nothing
         End If
     End Sub
@@ -79,7 +78,7 @@ Public Class CoreClientControl
             client.Open()
             auth = client.AuthenticateStation(mActivationKey)
         Catch ex As Exception
-            If client IsNot Nothing Then client.Abort()
+            AbortQuietly(client)
             Return
         End Try
         mAuthToken = auth.AuthToken
@@ -91,8 +90,20 @@ Public Class CoreClientControl
     Private Sub Disconnect()
         Dim client As CoreClient = Interlocked.Exchange(mClient, Nothing)
         If client Is Nothing Then Return
-        client.Abort()
+        AbortQuietly(client)
         RaiseEvent ConnectionStatusChanged(Me, False)
+    End Sub
+
+    ''' <summary>
+    ''' Closing a duplex client can hang under Mono, so it is aborted; a client whose channel never
+    ''' opened can throw even then.
+    ''' </summary>
+    Private Shared Sub AbortQuietly(ByVal client As CoreClient)
+        If client Is Nothing Then Return
+        Try
+            client.Abort()
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>
