@@ -1,12 +1,20 @@
 #!/usr/bin/env bash
-# Builds every project, then runs all tests under Mono and prints "N passed, N failed".
+# Builds every project, then runs all tests under Mono (on Xvfb when there is no display) and prints
+# "N passed, N failed".
 set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Velvalin.slnx -nologo -v q
+gcc -shared -fPIC -o stubs/SerialLines/modemlines.so stubs/SerialLines/modemlines.c -ldl
 export MONO_IOMAP=all MONO_EVENTLOG_TYPE="local:$PWD/tests/bin/eventlog"
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :77 -screen 0 1400x900x24 -nolisten tcp & xvfb=$!
+  trap 'kill $xvfb' EXIT
+  export DISPLAY=:77
+  for i in $(seq 100); do [ -S /tmp/.X11-unix/X77 ] && break; sleep 0.1; done
+fi
 cd tests/bin/Debug/net48
 set +e
-xvfb-run -a -s "-screen 0 1400x900x24" mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" Tests.dll -xml results.xml | tee run.log
+LD_PRELOAD="$OLDPWD/stubs/SerialLines/modemlines.so" mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" Tests.dll -xml results.xml | tee run.log
 code=${PIPESTATUS[0]}
 set -e
 total=$(grep -o 'Total: [0-9]*' run.log | awk '{s+=$2} END{print s+0}')

@@ -10,6 +10,11 @@ Public Class CommonTests
 
     <Fact>
     Public Sub FileLogger_WritesAtOrUnderItsLevel_AndRemoveTakesTheOneOfThatLevel()
+        For Each level As LogLevel In [Enum].GetValues(GetType(LogLevel))
+            For Each added In Enumerable.Range(1, 10)
+                AppLogger.Remove(New FileLogger(level))
+            Next
+        Next
         Dim logger As New FileLogger(LogLevel.Info)
         File.Delete(logger.FilePath)
         AppLogger.Add(logger)

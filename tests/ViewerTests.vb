@@ -97,3 +97,35 @@ Public Class ViewerTests
     End Sub
 
 End Class
+
+Public Class ViewerPartsTests
+
+    <Fact>
+    Public Sub OutboundCreate_UnitCellsLoseTheirU_BlankBecomesOne_TotalReadsRowZero()
+        Using form As New FrmOutboundCreate()
+            Dim grid = CType(Viewer.Member(form, "dgvInputs"), DataGridView)
+            grid.Rows.Add("Units", "12U")
+            grid.Rows.Add("More", "7")
+            Dim edit = Sub(handler As String, e As EventArgs) form.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {grid, e})
+            edit("dgvInputs_CellBeginEdit", New DataGridViewCellCancelEventArgs(1, 0))
+            Assert.Equal("12", grid.Rows(0).Cells(1).Value)
+            Assert.Equal(12, form.GetUMTotal())
+            grid.Rows(0).Cells(1).Value = " "
+            edit("dgvInputs_CellEndEdit", New DataGridViewCellEventArgs(1, 0))
+            Assert.Equal(1, form.GetUMTotal())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Percentages_AndActivityLogLines()
+        Using form As New FrmMain()
+            Assert.Equal((1 / 3 * 100).ToString("F2") & "%", form.GetPercentageString(1, 3))
+            Assert.Equal("N/A", form.GetPercentageString(5, 0))
+        End Using
+        Dim message = "activity " & Guid.NewGuid().ToString()
+        ActivityLogger.Log(message)
+        Dim line = File.ReadAllLines(Directory.GetFiles(".", "DevKitLog_*.log").Single()).Last()
+        Assert.Matches("^\S+ \S+( \S+)? +: " & message & "$", line)
+    End Sub
+
+End Class

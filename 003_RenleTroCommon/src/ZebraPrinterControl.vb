@@ -107,13 +107,11 @@ Namespace Communications
                     Lost()
                 End Try
             Loop Until mStopRequested.WaitOne(CHECK_INTERVAL_MS)
-            If mConnection IsNot Nothing Then mConnection.Close()
-            mConnection = Nothing
-            If IsConnected Then
-                _IsConnected = False
-                RaiseEvent ConnectionStatusChanged(Me, False)
-            End If
-            RaiseEvent StatusChange(Me, CtrlState.Stopped)
+            Lost()
+            Try
+                RaiseEvent StatusChange(Me, CtrlState.Stopped)
+            Catch ex As Exception
+            End Try
         End Sub
 
         Private Sub Connect()
@@ -131,13 +129,19 @@ Namespace Communications
             RaiseEvent StatusChange(Me, CtrlState.Idle)
         End Sub
 
+        ''' <summary>
+        ''' Drops the connection and reports it; a fault in the host's handlers doesn't end the control.
+        ''' </summary>
         Private Sub Lost()
             If mConnection IsNot Nothing Then mConnection.Close()
             mConnection = Nothing
             If IsConnected Then
                 _IsConnected = False
-                RaiseEvent ConnectionStatusChanged(Me, False)
-                RaiseEvent StatusChange(Me, CtrlState.Faulted)
+                Try
+                    RaiseEvent ConnectionStatusChanged(Me, False)
+                    RaiseEvent StatusChange(Me, CtrlState.Faulted)
+                Catch ex As Exception
+                End Try
             End If
         End Sub
 
