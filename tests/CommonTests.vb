@@ -11,7 +11,7 @@ Public Class CommonTests
     <Fact>
     Public Sub FileLogger_WritesAtOrUnderItsLevel_AndRemoveTakesTheOneOfThatLevel()
         For Each level As LogLevel In [Enum].GetValues(GetType(LogLevel))
-            For Each added In Enumerable.Range(1, 10)
+            For Each added In Enumerable.Range(1, 1000)
                 AppLogger.Remove(New FileLogger(level))
             Next
         Next

@@ -13,8 +13,7 @@ Public Class CoreServiceHost
 
     Public Sub New(ByVal port As Integer)
         Address = "net.tcp://127.0.0.1:" & port & "/VelvalinCore"
-        mHost = New ServiceHost(New CoreServiceStandIn.CoreService(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "seed.txt")))
-        mHost.AddServiceEndpoint(GetType(ICoreService), New NetTcpBinding(SecurityMode.None), Address)
+        mHost = CoreServiceStandIn.CoreService.CreateHost(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "seed.txt"), Address)
         mHost.Open()
     End Sub
 
@@ -23,8 +22,18 @@ Public Class CoreServiceHost
         Return New CoreClient(New InstanceContext(New CoreCallbackHandler()), binding, New EndpointAddress(Address))
     End Function
 
+    Public ReadOnly Property IsOpen As Boolean
+        Get
+            Return mHost.State = CommunicationState.Opened
+        End Get
+    End Property
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        mHost.Abort()
+        Try
+            mHost.Close(TimeSpan.FromSeconds(2))
+        Catch ex As Exception
+            mHost.Abort()
+        End Try
     End Sub
 
 End Class

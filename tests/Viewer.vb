@@ -13,29 +13,60 @@ Public Class Viewer
     Implements IDisposable
 
     Private Const FLAGS As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
-    Public ReadOnly Core As New CoreServiceHost(8792)
+    Private Shared mCore As CoreServiceHost
     Public ReadOnly Printer As New ZebraPrinterStandIn.PrinterStandIn("127.0.0.3", "ZBR4410001", "00:07:4d:5a:10:01")
     Public Form As FrmMain
-    Private ReadOnly mUiThread As Thread
+
+    ''' <summary>
+    ''' One UI thread for every test's main form, as a program has one.
+    ''' </summary>
+    Private Shared ReadOnly UiThread As SynchronizationContext = StartUiThread()
+
+    Private Shared Function StartUiThread() As SynchronizationContext
+        Dim context As SynchronizationContext = Nothing
+        Dim ready As New ManualResetEvent(False)
+        Dim ui As New Thread(Sub()
+                                 context = New WindowsFormsSynchronizationContext()
+                                 ready.Set()
+                                 Application.Run()
+                             End Sub) With {.IsBackground = True}
+        ui.Start()
+        ready.WaitOne()
+        Return context
+    End Function
+
+    ''' <summary>
+    ''' The core service the viewers log in to, opened again after a test has stopped it.
+    ''' </summary>
+    Public ReadOnly Property Core As CoreServiceHost
+        Get
+            If mCore Is Nothing OrElse Not mCore.IsOpen Then mCore = New CoreServiceHost(8792)
+            Return mCore
+        End Get
+    End Property
 
     Public Sub New()
         Printer.Start()
-        Dim shown As New ManualResetEvent(False)
-        mUiThread = New Thread(Sub()
-                                   Form = New FrmMain()
-                                   AddHandler Form.Shown, Sub() shown.Set()
-                                   Application.Run(Form)
-                               End Sub)
-        mUiThread.Start()
-        Assert.True(shown.WaitOne(30000), "the main form did not show")
-        WaitUntil(Function() Text(Form, "lblCoreStatus") = "Core: Online")
+        Dim opened = Core
+        UiThread.Send(Sub(state)
+                          Form = New FrmMain()
+                          Form.Show()
+                      End Sub, Nothing)
+        Try
+            WaitUntil(Function() Text(Form, "lblCoreStatus") = "Core: Online", "core login")
+        Catch
+            Dispose()
+            Throw
+        End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If mUiThread.IsAlive Then Form.BeginInvoke(Sub() Form.Close())
-        mUiThread.Join(30000)
-        Printer.Stop()
-        Core.Dispose()
+        Try
+            UiThread.Send(Sub(state) Form.Close(), Nothing)
+            Assert.True(Form.IsDisposed, "the main form did not close")
+        Finally
+            Printer.Stop()
+        End Try
     End Sub
 
     Public Shared Function Member(target As Object, name As String) As Object

@@ -39,8 +39,8 @@ Public Class ViewerOptionsTests
 
     <Fact>
     Public Sub OptionsGeneral_OkSavesAndRestartsThePrinter_CancelKeeps()
-        Using viewer As New Viewer()
-            Try
+        Try
+            Using viewer As New Viewer()
                 Dim options = OpenOptions(viewer.Form, PASSWORD)
                 Assert.Equal("127.0.0.3", Viewer.Text(options, "txtPrinterIPAddress"))
                 Assert.Equal("TEST-01", Viewer.Text(options, "lblMachineID"))
@@ -56,12 +56,12 @@ Public Class ViewerOptionsTests
                 Viewer.Post(options, "BtnCancel_Click", Nothing, EventArgs.Empty)
                 Viewer.WaitUntil(Function() Not Application.OpenForms.OfType(Of FrmOptions)().Any(), "options closed")
                 Assert.Equal("TEST-01", App.Configuration.MachineID)
-            Finally
-                App.Configuration.Printer_IP_Address = "127.0.0.3"
-                App.Configuration.VerboseLoggingEnabled = False
-                App.Configuration.Write()
-            End Try
-        End Using
+            End Using
+        Finally
+            App.Configuration.Printer_IP_Address = "127.0.0.3"
+            App.Configuration.VerboseLoggingEnabled = False
+            App.Configuration.Write()
+        End Try
     End Sub
 
     <Fact>
@@ -111,9 +111,11 @@ Public Class ViewerOptionsTests
                 first = Viewer.Member(viewer.Form, "mSerialPortSendBarcode")
                 Assert.True(IsOpen(first))
                 Viewer.Dismiss(OpenOptions(viewer.Form, PASSWORD), DialogResult.OK)
-                Viewer.WaitUntil(Function() Not Application.OpenForms.OfType(Of FrmOptions)().Any(), "options closed")
-                Dim second = Viewer.OnUi(viewer.Form, Function() Viewer.Member(viewer.Form, "mSerialPortSendBarcode"))
-                Assert.NotSame(first, second)
+                Dim second As Object = first
+                Viewer.WaitUntil(Function()
+                                     second = Viewer.OnUi(viewer.Form, Function() Viewer.Member(viewer.Form, "mSerialPortSendBarcode"))
+                                     Return second IsNot Nothing AndAlso second IsNot first
+                                 End Function, "port reopened")
                 Assert.False(IsOpen(first))
                 Assert.True(IsOpen(second))
                 first = second

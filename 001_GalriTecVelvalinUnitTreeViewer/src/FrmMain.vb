@@ -89,7 +89,8 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
     End Sub
 
     ''' <summary>
-    ''' Devices are released in order: printer, then scanner, then the repeater port.
+    ''' Devices are released in order: printer, then scanner, then the repeater port, then the core
+    ''' connection.
     ''' </summary>
     Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
         MyBase.OnFormClosing(e)
@@ -97,6 +98,7 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
         ShutDownLabelPrinter()
         ReleaseBarcodeScanner()
         DisableBarcodeRepeater()
+        ShutdownCoreServices()
 
         ActivityLogger.Log("GalriTec.Velvalin.UI.OUTPUT.exe Shutdown")
 

@@ -104,14 +104,10 @@ Namespace Communications
                         GetVar(SERIAL_VAR)
                     End If
                 Catch ex As Exception
-                    Lost()
+                    Lost(CtrlState.Faulted)
                 End Try
             Loop Until mStopRequested.WaitOne(CHECK_INTERVAL_MS)
-            Lost()
-            Try
-                RaiseEvent StatusChange(Me, CtrlState.Stopped)
-            Catch ex As Exception
-            End Try
+            Lost(CtrlState.Stopped)
         End Sub
 
         Private Sub Connect()
@@ -130,19 +126,19 @@ Namespace Communications
         End Sub
 
         ''' <summary>
-        ''' Drops the connection and reports it; a fault in the host's handlers doesn't end the control.
+        ''' Drops the connection and reports a lost printer (Faulted) or the control's end (Stopped); a
+        ''' fault in the host's handlers doesn't end the control.
         ''' </summary>
-        Private Sub Lost()
+        Private Sub Lost(ByVal state As CtrlState)
             If mConnection IsNot Nothing Then mConnection.Close()
             mConnection = Nothing
-            If IsConnected Then
-                _IsConnected = False
-                Try
-                    RaiseEvent ConnectionStatusChanged(Me, False)
-                    RaiseEvent StatusChange(Me, CtrlState.Faulted)
-                Catch ex As Exception
-                End Try
-            End If
+            Dim wasConnected As Boolean = IsConnected
+            _IsConnected = False
+            Try
+                If wasConnected Then RaiseEvent ConnectionStatusChanged(Me, False)
+                If wasConnected OrElse state = CtrlState.Stopped Then RaiseEvent StatusChange(Me, state)
+            Catch ex As Exception
+            End Try
         End Sub
 
         ''' <summary>

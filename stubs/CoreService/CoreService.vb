@@ -47,6 +47,17 @@ Public Class CoreService
         Next
     End Sub
 
+    ''' <summary>
+    ''' A host for the service at the address given. Sessions that clients drop without closing stay
+    ''' counted here, so the session limit is set high.
+    ''' </summary>
+    Public Shared Function CreateHost(ByVal seedFile As String, ByVal address As String) As ServiceHost
+        Dim host As New ServiceHost(New CoreService(seedFile))
+        host.AddServiceEndpoint(GetType(ICoreService), New NetTcpBinding(SecurityMode.None), address)
+        host.Description.Behaviors.Add(New Description.ServiceThrottlingBehavior With {.MaxConcurrentSessions = 10000, .MaxConcurrentCalls = 1000})
+        Return host
+    End Function
+
     Private Shared Function ParseDate(ByVal text As String) As Date?
         If text = "" Then Return Nothing
         Return Date.ParseExact(text, "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture)
@@ -64,33 +75,14 @@ Public Class CoreService
 
     ''' <summary>
     ''' Runs a change for an authenticated session. The change returns Nothing, or the reason it was refused.
-    ''' Subscribers hear of every change made.
     ''' </summary>
     Private Function Change(ByVal authToken As String, ByVal apply As Func(Of String)) As CoreResponse
-        Dim reply As CoreResponse = Query(authToken, Function(code, msg) New CoreResponse(code, msg),
+        Return Query(authToken, Function(code, msg) New CoreResponse(code, msg),
             Function()
                 Dim refused As String = apply()
                 Return If(refused Is Nothing, New CoreResponse(), New CoreResponse(ErrorCode.InvalidRequest, refused))
             End Function)
-        If Not reply.IsError Then NotifySubscribers()
-        Return reply
     End Function
-
-    Private Sub NotifySubscribers()
-        Dim subscribers As ICoreServiceEvents()
-        SyncLock mLock
-            subscribers = mSubscribers.ToArray()
-        End SyncLock
-        For Each subscriber In subscribers
-            Try
-                subscriber.placeholder()
-            Catch ex As Exception
-                SyncLock mLock
-                    mSubscribers.Remove(subscriber)
-                End SyncLock
-            End Try
-        Next
-    End Sub
 
     Public Sub Subscribe() Implements ICoreService.Subscribe
         Dim callback = OperationContext.Current.GetCallbackChannel(Of ICoreServiceEvents)()

@@ -3,14 +3,12 @@
 Imports System.Configuration
 Imports System.IO
 Imports System.ServiceModel
-Imports RenleTro.Velvalin.Core
 
 Module Program
 
     Sub Main(args As String())
         Dim seedFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("SeedFile"))
-        Using host As New ServiceHost(New CoreService(seedFile))
-            host.AddServiceEndpoint(GetType(ICoreService), New NetTcpBinding(SecurityMode.None), ConfigurationManager.AppSettings("Address"))
+        Using host As ServiceHost = CoreService.CreateHost(seedFile, ConfigurationManager.AppSettings("Address"))
             host.Open()
             Console.WriteLine("Velvalin Core stand-in listening on {0}", ConfigurationManager.AppSettings("Address"))
             If Console.IsInputRedirected Then
