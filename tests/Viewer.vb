@@ -54,9 +54,10 @@ Public Class Viewer
                       End Sub, Nothing)
         Try
             WaitUntil(Function() Text(Form, "lblCoreStatus") = "Core: Online", "core login")
-        Catch
+        Catch ex As Exception
+            Dim labels = Text(Form, "lblPrinterStatus") & ", " & Text(Form, "lblCoreStatus")
             Dispose()
-            Throw
+            Throw New Exception(ex.Message & " (" & labels & ")", ex)
         End Try
     End Sub
 
