@@ -102,6 +102,7 @@ Public Class ViewerOptionsTests
 
     <Fact>
     Public Sub BarcodeRepeater_OpensItsPort_ReopensAfterOptions_AndClosesAtExit()
+        File.Delete("/tmp/velvalin-test-repeater")
         Dim pair = Process.Start("socat", "pty,raw,echo=0,link=/tmp/velvalin-test-repeater pty,raw,echo=0,link=/tmp/velvalin-test-device")
         Viewer.WaitUntil(Function() File.Exists("/tmp/velvalin-test-repeater"), "serial pair")
         App.Configuration.BarcodeRepeaterEnabled = True
@@ -123,6 +124,7 @@ Public Class ViewerOptionsTests
             Assert.False(IsOpen(first))
         Finally
             App.Configuration.BarcodeRepeaterEnabled = False
+            App.Configuration.Write()
             pair.Kill()
         End Try
     End Sub
