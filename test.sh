@@ -7,10 +7,12 @@ dotnet build Velvalin.slnx -nologo -v q
 gcc -shared -fPIC -o stubs/SerialLines/modemlines.so stubs/SerialLines/modemlines.c -ldl
 export MONO_IOMAP=all MONO_EVENTLOG_TYPE="local:$PWD/tests/bin/eventlog"
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :77 -screen 0 1400x900x24 -nolisten tcp & xvfb=$!
-  trap 'kill $xvfb' EXIT
-  export DISPLAY=:77
-  for i in $(seq 100); do [ -S /tmp/.X11-unix/X77 ] && break; sleep 0.1; done
+  # Xvfb picks a free display and writes its number once it is ready.
+  displayfile=$(mktemp)
+  Xvfb -displayfd 9 -screen 0 1400x900x24 -nolisten tcp 9>"$displayfile" & xvfb=$!
+  trap 'kill $xvfb; rm -f "$displayfile"' EXIT
+  for i in $(seq 100); do [ -s "$displayfile" ] && break; sleep 0.1; done
+  export DISPLAY=":$(cat "$displayfile")"
 fi
 cd tests/bin/Debug/net48
 set +e
