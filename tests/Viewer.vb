@@ -47,7 +47,7 @@ Public Class Viewer
 
     Public Sub New()
         Printer.Start()
-        Dim opened = Core
+        Dim opened = Core ' opens the core service when none is open
         UiThread.Send(Sub(state)
                           Form = New FrmMain()
                           Form.Show()
