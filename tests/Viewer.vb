@@ -46,6 +46,8 @@ Public Class Viewer
     End Property
 
     Public Sub New()
+        ' A form made on this test thread before leaves a WinForms context here that nothing pumps.
+        SynchronizationContext.SetSynchronizationContext(Nothing)
         Printer.Start()
         Dim opened = Core ' opens the core service when none is open
         UiThread.Send(Sub(state)
