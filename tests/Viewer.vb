@@ -18,21 +18,25 @@ Public Class Viewer
     Public Form As FrmMain
 
     ''' <summary>
-    ''' One UI thread for every test's main form, as a program has one.
+    ''' One UI thread for every test's main form, as a program has one, reached through a control made
+    ''' on it. Mono's WindowsFormsSynchronizationContext can't lead there: every one of them sends to
+    ''' one control, made on whichever thread used Windows Forms first (this test thread, after a form
+    ''' test), and the main form would then be made on a thread that runs no message loop.
     ''' </summary>
-    Private Shared ReadOnly UiThread As SynchronizationContext = StartUiThread()
+    Private Shared ReadOnly UiThread As Control = StartUiThread()
 
-    Private Shared Function StartUiThread() As SynchronizationContext
-        Dim context As SynchronizationContext = Nothing
+    Private Shared Function StartUiThread() As Control
+        Dim marshal As Control = Nothing
         Dim ready As New ManualResetEvent(False)
         Dim ui As New Thread(Sub()
-                                 context = New WindowsFormsSynchronizationContext()
+                                 marshal = New Control()
+                                 marshal.CreateControl()
                                  ready.Set()
                                  Application.Run()
                              End Sub) With {.IsBackground = True}
         ui.Start()
         ready.WaitOne()
-        Return context
+        Return marshal
     End Function
 
     ''' <summary>
@@ -50,10 +54,10 @@ Public Class Viewer
         SynchronizationContext.SetSynchronizationContext(Nothing)
         Printer.Start()
         Dim opened = Core ' opens the core service when none is open
-        UiThread.Send(Sub(state)
-                          Form = New FrmMain()
-                          Form.Show()
-                      End Sub, Nothing)
+        UiThread.Invoke(New MethodInvoker(Sub()
+                                              Form = New FrmMain()
+                                              Form.Show()
+                                          End Sub))
         Try
             WaitUntil(Function() Text(Form, "lblCoreStatus") = "Core: Online", "core login")
         Catch ex As Exception
@@ -65,7 +69,7 @@ Public Class Viewer
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
-            UiThread.Send(Sub(state) Form.Close(), Nothing)
+            UiThread.Invoke(New MethodInvoker(AddressOf Form.Close))
             Assert.True(Form.IsDisposed, "the main form did not close")
         Finally
             Printer.Stop()
