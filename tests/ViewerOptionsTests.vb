@@ -34,6 +34,11 @@ Public Class ViewerOptionsTests
             OpenOptions(viewer.Form, PASSWORD, DialogResult.Cancel)
             Assert.False(OptionsOpen())
             Viewer.Dismiss(OpenOptions(viewer.Form, PASSWORD))
+            Viewer.WaitUntil(Function() Not Application.OpenForms.OfType(Of FrmOptions)().Any(), "options closed")
+            Using scanner As New TcpClient("127.0.0.1", 9101), writer As New StreamWriter(scanner.GetStream()) With {.AutoFlush = True}
+                writer.WriteLine("23456")
+                Viewer.WaitUntil(Function() Viewer.Text(viewer.Form, "txTicketNum") = "23456", "scan after options")
+            End Using
         End Using
     End Sub
 

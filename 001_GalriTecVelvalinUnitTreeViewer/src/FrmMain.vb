@@ -147,6 +147,12 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
                 options.ShowDialog()
 
+                ' Back to the state before Menu, unless a core login has moved it on meanwhile.
+                ' Startup is not applied again: that would start the devices a second time.
+                If mCurrentState = SysState.Menu Then
+                    If mPreviousState = SysState.Startup Then mCurrentState = mPreviousState Else SysStateEngine(mPreviousState)
+                End If
+
                 'Shutdown and restart the barcode repeater, if any values have changed
                 DisableBarcodeRepeater()
                 If App.Configuration.BarcodeRepeaterEnabled Then
