@@ -16,10 +16,15 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 cd tests/bin/Debug/net48
 set +e
-LD_PRELOAD="$OLDPWD/stubs/SerialLines/modemlines.so" mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" Tests.dll -xml results.xml | tee run.log
+# A run that has not finished in 15 minutes is stopped: SIGQUIT makes Mono print its threads first.
+LD_PRELOAD="$OLDPWD/stubs/SerialLines/modemlines.so" timeout -s QUIT -k 30 900 mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" Tests.dll -xml results.xml | tee run.log
 code=${PIPESTATUS[0]}
 set -e
 total=$(grep -o 'Total: [0-9]*' run.log | awk '{s+=$2} END{print s+0}')
 failed=$(grep -o -E '(Failed|Errors): [0-9]*' run.log | awk '{s+=$2} END{print s+0}')
+if [ "$code" -eq 124 ] || [ "$code" -eq 137 ]; then
+  echo "A test did not finish: the run was stopped after 15 minutes (the threads are listed above)."
+  failed=$((failed + 1))
+fi
 echo "$((total - failed)) passed, $failed failed"
 [ "$code" -eq 0 ] && [ "$total" -gt 0 ]

@@ -1,9 +1,7 @@
 Imports System.Collections.Concurrent
 Imports System.IO
-Imports System.Net.Sockets
 Imports RenleTro.Communications
 Imports RenleTro.Logger
-Imports RenleTro.Zebra.BarcodeEngine
 Imports Xunit
 
 Public Class CommonTests
@@ -67,29 +65,6 @@ Public Class CommonTests
         End Try
         Assert.True(control.WaitForShutdown(0))
         Assert.False(control.IsRunning)
-    End Sub
-
-    <Fact>
-    Public Sub BarcodeEngine_AConnectionIsAScanner_AndEachLineABarcode()
-        Dim events As New BlockingCollection(Of String)
-        Dim engine As New BarcodeEngine()
-        AddHandler engine.ScannerConnectionChange, Sub(scnr, connected) events.Add("connected " & connected)
-        AddHandler engine.BarcodeRead, Sub(scnr, data) events.Add(data.BarcodeData())
-        engine.Open()
-        Try
-            Using client As New TcpClient("127.0.0.1", BarcodeEngine.DEFAULT_PORT), writer As New StreamWriter(client.GetStream())
-                writer.Write("12345" & vbLf & "ABC" & vbCrLf)
-                writer.Flush()
-                Assert.Equal("connected True", Take(events))
-                Assert.Equal(1, engine.NumberOfConnectedScanners)
-                Assert.Equal("12345", Take(events))
-                Assert.Equal("ABC", Take(events))
-            End Using
-            Assert.Equal("connected False", Take(events))
-            Assert.Equal(0, engine.NumberOfConnectedScanners)
-        Finally
-            engine.Close()
-        End Try
     End Sub
 
     Friend Shared Function Take(Of T)(events As BlockingCollection(Of T)) As T

@@ -19,7 +19,15 @@ Public Class CoreServiceHost
 
     Public Function NewClient() As CoreClient
         Dim binding As New NetTcpBinding(SecurityMode.None) With {.SendTimeout = TimeSpan.FromSeconds(5)}
-        Return New CoreClient(New InstanceContext(New CoreCallbackHandler()), binding, New EndpointAddress(Address))
+        Dim client As New CoreClient(New InstanceContext(New CoreCallbackHandler()), binding, New EndpointAddress(Address))
+        ' Opened as CoreClientControl opens one: Mono's client would wait for the service's answer forever.
+        Dim opening As IAsyncResult = client.InnerChannel.BeginOpen(Nothing, Nothing)
+        If Not opening.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(10)) Then
+            client.Abort()
+            Throw New TimeoutException("the core service did not answer a new connection in time")
+        End If
+        client.InnerChannel.EndOpen(opening)
+        Return client
     End Function
 
     Public ReadOnly Property IsOpen As Boolean

@@ -4,24 +4,25 @@ Imports Xunit
 Public Class CoreFixture
     Implements IDisposable
     Public ReadOnly Host As New CoreServiceHost(8790)
+    ''' <summary>
+    ''' One connection for the class: Mono's net.tcp listener now and then misses a new one.
+    ''' </summary>
+    Public ReadOnly Client As CoreClient = Host.NewClient()
     Public Sub Dispose() Implements IDisposable.Dispose
+        Client.Abort()
         Host.Dispose()
     End Sub
 End Class
 
 Public Class CoreClientTests
-    Implements IClassFixture(Of CoreFixture), IDisposable
+    Implements IClassFixture(Of CoreFixture)
 
     Private ReadOnly mClient As CoreClient
     Private ReadOnly mToken As String
 
     Public Sub New(fixture As CoreFixture)
-        mClient = fixture.Host.NewClient()
+        mClient = fixture.Client
         mToken = mClient.AuthenticateStation("EXAMPLE-STATION-KEY").AuthToken
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mClient.Abort()
     End Sub
 
     <Fact>

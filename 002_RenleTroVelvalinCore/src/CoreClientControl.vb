@@ -75,7 +75,12 @@ Public Class CoreClientControl
         Dim auth As CoreAuthResponse
         Try
             client = New CoreClient(New InstanceContext(New CoreCallbackHandler()), mCoreEndPointName)
-            client.Open()
+            ' Mono's net.tcp client waits for the service's answer to a new connection with no time
+            ' limit, and Mono's listener can miss a connection: the binding's open timeout is kept
+            ' here, and the next check connects again.
+            Dim opening As IAsyncResult = client.InnerChannel.BeginOpen(Nothing, Nothing)
+            If Not opening.AsyncWaitHandle.WaitOne(client.Endpoint.Binding.OpenTimeout) Then Throw New TimeoutException()
+            client.InnerChannel.EndOpen(opening)
             auth = client.AuthenticateStation(mActivationKey)
         Catch ex As Exception
             AbortQuietly(client)
