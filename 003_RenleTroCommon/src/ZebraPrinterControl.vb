@@ -110,22 +110,12 @@ Namespace Communications
             Lost(CtrlState.Stopped)
         End Sub
 
-        ''' <summary>
-        ''' Connects on this thread, waiting one check interval at most; no thread-pool work is needed,
-        ''' so a busy pool can't hold the printer back.
-        ''' </summary>
         Private Sub Connect()
             Dim connection As New TcpClient()
-            connection.Client.Blocking = False
-            Try
-                connection.Client.Connect(Net.IPAddress.Parse(mConfig.IPAddress), ZebraConfig.PORT)
-            Catch ex As SocketException When ex.SocketErrorCode = SocketError.WouldBlock OrElse ex.SocketErrorCode = SocketError.InProgress
-            End Try
-            If Not connection.Client.Poll(CHECK_INTERVAL_MS * 1000, SelectMode.SelectWrite) OrElse Not connection.Connected Then
+            If Not connection.ConnectAsync(mConfig.IPAddress, ZebraConfig.PORT).Wait(CHECK_INTERVAL_MS) Then
                 connection.Close()
                 Throw New TimeoutException("No printer at " & mConfig.IPAddress)
             End If
-            connection.Client.Blocking = True
             connection.ReceiveTimeout = CHECK_INTERVAL_MS
             mConnection = connection
             _PrinterSerialNbr = GetVar(SERIAL_VAR)
