@@ -117,11 +117,13 @@ Public Class ViewerPartsTests
     End Sub
 
     <Fact>
-    Public Sub Percentages_AndActivityLogLines()
+    Public Sub Percentages_ActivityLogLines_AndNamesWithoutIllegalChars()
         Using form As New FrmMain()
             Assert.Equal((1 / 3 * 100).ToString("F2") & "%", form.GetPercentageString(1, 3))
             Assert.Equal("N/A", form.GetPercentageString(5, 0))
         End Using
+        Dim removeIllegal = GetType(FrmMain).Assembly.GetType("GalriTec.Velvalin.UnitTreeViewer.GlobalFunctions").GetMethod("RemoveIllegalCharsInPath", {GetType(String)})
+        Assert.Equal("abc", removeIllegal.Invoke(Nothing, {"a" & IO.Path.GetInvalidFileNameChars()(0) & "b/c"}))
         Dim message = "activity " & Guid.NewGuid().ToString()
         ActivityLogger.Log(message)
         Dim line = File.ReadAllLines(Directory.GetFiles(".", "DevKitLog_*.log").Single()).Last()

@@ -581,14 +581,14 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
         End Try
     End Sub
     ''' <summary>
-    ''' The length is checked before IsNumeric. A Nothing input throws here, so callers either pass
+    ''' The length is checked before the digits. A Nothing input throws here, so callers either pass
     ''' checked text or catch the exception.
     ''' </summary>
     Function IsFiveOrSixDigitNumber(ByVal input As String) As Boolean
         ' Check if the length is either 5 or 6
         If input.Length = 5 OrElse input.Length = 6 Then
-            ' Check that the string is numeric
-            If IsNumeric(input) Then
+            ' Check that the string is all digits
+            If input.All(Function(ch) ch >= "0"c AndAlso ch <= "9"c) Then
                 Return True
             End If
         End If
@@ -659,11 +659,11 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
             End If
 
             If RunningProcess Then
-                If lblBarcodeStatus.Text <> "Scanner: IDLE" Then
+                If lblBarcodeStatus.Text <> "Scanner: connected" Then
                     ActivityLogger.Log($"SR IDLE")
                 End If
             Else
-                If lblBarcodeStatus.Text <> "Scanner: [NOT AVAIL]" Then
+                If lblBarcodeStatus.Text <> "Scanner: disconnected" Then
                     ActivityLogger.Log($"SR OFFLINE")
                 End If
             End If
@@ -767,9 +767,11 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
         Try
 
-            ' Any earlier client is shut down and dropped first, with a half-second pause, because
+            ' Any earlier client loses its handlers, is shut down and dropped first, with a half-second pause, because
             ' StartupCoreServices runs again on every printer Idle/Printing state.
             If mCoreClient IsNot Nothing Then
+                RemoveHandler mCoreClient.ConnectionStatusChanged, AddressOf Core_ConnectionStatusChanged
+                RemoveHandler mCoreClient.AuthenticationChanged, AddressOf Core_AuthenticationChanged
                 mCoreClient.Shutdown()
                 Threading.Thread.Sleep(500)
                 mCoreClient = Nothing

@@ -272,11 +272,12 @@ Public Class FrmOptions
 
 	Private Sub PingDevice(pIPAddress As String)
 		Try
-			Dim pingSender As New Ping()
 			Dim reply As PingReply
 			' Send a ping to the IP address specified in the TextBox,
 			' wait no more than 5 seconds for a reply.
-			reply = pingSender.Send(pIPAddress.Trim(), 5000)
+			Using pingSender As New Ping()
+				reply = pingSender.Send(pIPAddress.Trim(), 5000)
+			End Using
 
 			If reply.Status = IPStatus.Success Then
 				BigMessageBox.Show("Ping succeeded.", "Ping Device", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0)

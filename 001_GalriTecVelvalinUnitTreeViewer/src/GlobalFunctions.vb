@@ -22,11 +22,11 @@ Module GlobalFunctions
     End Property
 
     '''    <summary>
-    '''    Replaces characters that are illegal in file names with a null character
+    '''    Removes characters that are illegal in file names
     '''    </summary>
     public Function RemoveIllegalCharsInPath(ByVal path As String) As String
 
-        Return RemoveIllegalCharsInPath(path, "")
+        Return System.IO.Path.GetInvalidFileNameChars.Aggregate(path, Function(current, c) current.Replace(c.ToString(), ""))
 
     End Function
 
