@@ -45,7 +45,7 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' True after the core accepts the login. It gates loading of the station list.
     ''' </summary>
-    Private mEnteredLabelNumValidated As Boolean
+    Private mCoreAuthenticated As Boolean
 
     Public Const EVENTLOGGER_SOURCE As String = "GalriTec.Velvalin.UnitTreeViewer"
     Public Const EVENTLOGGER_LOGNAME As String = "GalriTec"
@@ -102,8 +102,7 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
         ActivityLogger.Log("GalriTec.Velvalin.UI.OUTPUT.exe Shutdown")
 
-        Dim App As Array = System.Diagnostics.Process.GetProcessesByName("DevExpress.DataAccess.UI.Wizard.exe")
-        For Each p As System.Diagnostics.Process In App
+        For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("DevExpress.DataAccess.UI.Wizard.exe")
             If p.MainWindowTitle = "" Then
                 p.Kill()
             End If
@@ -327,7 +326,7 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
                     ' The station list is filled once, after a successful core login. Later logins
                     ' re-enter this state, and the flag stops the items from being added again.
-                    If mEnteredLabelNumValidated AndAlso Not mShownOutputProcessOptions Then
+                    If mCoreAuthenticated AndAlso Not mShownOutputProcessOptions Then
                         Dim coreStationResponse As CoreMachineCenterResponse = Nothing
                         mCoreClient.MachineCenterInfo_GetAll(coreStationResponse)
                         If coreStationResponse IsNot Nothing AndAlso
@@ -516,9 +515,9 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
             End If
 
             If RunningProcess Then
-                ActivityLogger.Log($"LP IDLE")
+                ActivityLogger.Log("LP IDLE")
             Else
-                ActivityLogger.Log($"LP OFFLINE")
+                ActivityLogger.Log("LP OFFLINE")
             End If
 
             Dim txt As String = $"Printer: {If(RunningProcess, "connected", "disconnected")}"
@@ -618,8 +617,7 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
                     ' Every connected scanner is put in IBM table-top host mode and enabled.
                     ' mZebraScanner ends up holding the last one in the list.
                     mBarcodeEngine.ChangeScannerHostMode(mZebraScanner.ScannerId, RenleTro.Zebra.BarcodeEngine.USBHostMode.IBMTableTop46xx, True, True)
-                    Dim result As String
-                    result = mBarcodeEngine.ScanEnable(mZebraScanner.ScannerId)
+                    mBarcodeEngine.ScanEnable(mZebraScanner.ScannerId)
 
                 Next
 
@@ -660,11 +658,11 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
             If RunningProcess Then
                 If lblBarcodeStatus.Text <> "Scanner: connected" Then
-                    ActivityLogger.Log($"SR IDLE")
+                    ActivityLogger.Log("SR IDLE")
                 End If
             Else
                 If lblBarcodeStatus.Text <> "Scanner: disconnected" Then
-                    ActivityLogger.Log($"SR OFFLINE")
+                    ActivityLogger.Log("SR OFFLINE")
                 End If
             End If
 
@@ -845,9 +843,9 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
 
             ' This flag must be set before SysStateEngine below. ApplyNewState only loads the
             ' station list when it is True.
-            Me.mEnteredLabelNumValidated = Not authResponse.IsError
+            Me.mCoreAuthenticated = Not authResponse.IsError
 
-            If Me.mEnteredLabelNumValidated = True Then
+            If Me.mCoreAuthenticated = True Then
 
                 ' The label's back colour serves as the last known state. The ONLINE/OFFLINE
                 ' activity entry is written only when that state flips.
@@ -875,9 +873,6 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
                 lblCoreStatus.BackColor = Color.Red
                 lblCoreStatus.ForeColor = Color.White
                 ActivityLogger.Log("CORE OFFLINE")
-
-
-                Dim EndPointMsg As String = "No trace configured for " & App.Configuration.StationName & " please check options."
 
             End If
         Catch ex As Exception
@@ -1008,14 +1003,14 @@ Public Class FrmMain : Inherits System.Windows.Forms.Form
             ' NodeMouseClick also fires on the rest of the row, such as the expand glyph. Only a
             ' click inside the node's label opens a ticket.
             If e.Node.Bounds.Contains(e.Location) Then
-                Dim nodeText = e.Node.Name
+                Dim nodeName = e.Node.Name
 
                 ' Pattern to match a series of digits (5 or 6) at the start of the string
                 Dim rgx As New Regex("^\d{5,6}")
 
                 ' The match is anchored at the start and takes up to six digits. "1234567" yields
                 ' "123456", and "1234" does not match at all.
-                Dim rxMatch As Match = rgx.Match(nodeText)
+                Dim rxMatch As Match = rgx.Match(nodeName)
 
                 If rxMatch.Success Then
                     ' Get the primary number as a string

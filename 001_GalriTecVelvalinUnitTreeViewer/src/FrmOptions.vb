@@ -8,7 +8,7 @@ Public Class FrmOptions
 
 #Region "Declarations"
 
-	Private mFirstSelectedTab As TabPage = Nothing
+	Private mSelectedTab As TabPage = Nothing
 	Private ReadOnly ViewOnly As Boolean = False
 	Private ReadOnly mTabButton As New OnScreenKeyboardButton
 	Private MValidator As Windows.Forms.FormValidator
@@ -41,7 +41,7 @@ Public Class FrmOptions
 
 		' The reset lets the first SelectTab run. SetOptionButtonColor selects General, so the
 		' SelectTab call after it does nothing.
-		mFirstSelectedTab = Nothing
+		mSelectedTab = Nothing
 
 		SetOptionButtonColor(btnGeneral)
 		SelectTab(btnGeneral)
@@ -103,16 +103,16 @@ Public Class FrmOptions
 		If Utility.Security.EncryptStringSHA256(txtCurrentPassword.Text) = App.Configuration.InstalledResourceCode Then
 			If (txtNewPassword1.Text = txtNewPassword2.Text) Then
 				' The new hash is written at once and does not depend on OK or Cancel.
-				App.Configuration.InstalledResourceCode = Utility.Security.EncryptStringSHA256(txtNewPassword1.Text).ToString()
+				App.Configuration.InstalledResourceCode = Utility.Security.EncryptStringSHA256(txtNewPassword1.Text)
 				App.Configuration.Write()
 				txtCurrentPassword.Text = Nothing
 				txtNewPassword1.Text = Nothing
 				txtNewPassword2.Text = Nothing
 			Else
-				Windows.Forms.BigMessageBox.Show("The two NEW passwords do not match.  Please enter them again.", "Security", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, 0)
+				Windows.Forms.BigMessageBox.Show("The two NEW passwords do not match.  Please enter them again.", "Security", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, RightToLeft.No)
 			End If
 		Else
-			Windows.Forms.BigMessageBox.Show("The current password is incorrect.", "Security", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, 0)
+			Windows.Forms.BigMessageBox.Show("The current password is incorrect.", "Security", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, RightToLeft.No)
 
 		End If
 	End Sub
@@ -145,10 +145,10 @@ Public Class FrmOptions
 		If Not pTabPage Is Nothing Then
 
 			'Only handle if the tag page is not selected yet
-			If Not Object.Equals(pTabPage, mFirstSelectedTab) Then
+			If Not Object.Equals(pTabPage, mSelectedTab) Then
 				'Select the tab
 				tbcPanels.SelectedTab = pTabPage
-				mFirstSelectedTab = pTabPage
+				mSelectedTab = pTabPage
 
 				If pButton Is Nothing Then
 					pButton = FindButton(tlpMenu, GetTabKey(pTabPage))
@@ -280,13 +280,13 @@ Public Class FrmOptions
 			End Using
 
 			If reply.Status = IPStatus.Success Then
-				BigMessageBox.Show("Ping succeeded.", "Ping Device", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0)
+				BigMessageBox.Show("Ping succeeded.", "Ping Device", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, RightToLeft.No)
 			Else
-				BigMessageBox.Show("Ping Result: " + reply.Status.ToString(), "Ping Device", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
+				BigMessageBox.Show("Ping Result: " + reply.Status.ToString(), "Ping Device", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, RightToLeft.No)
 			End If
 		Catch ex As Exception
 			' A blank or malformed address makes Send throw, and its message is shown here.
-			BigMessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
+			BigMessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, RightToLeft.No)
 		End Try
 	End Sub
 	Private Sub FrmOptions_Load(sender As Object, e As EventArgs) Handles MyBase.Load

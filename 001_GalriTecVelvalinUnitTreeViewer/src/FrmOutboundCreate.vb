@@ -32,8 +32,7 @@ Public Class FrmOutboundCreate
         If cell.Value IsNot Nothing Then
             ' Every "U" is stripped so the operator edits a bare number. The replace is
             ' case-sensitive.
-            Dim val As String = cell.Value.ToString().Replace("U", "")
-            cell.Value = val
+            cell.Value = cell.Value.ToString().Replace("U", "")
         End If
 
     End Sub

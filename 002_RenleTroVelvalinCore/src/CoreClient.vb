@@ -506,12 +506,8 @@ Public Class CoreClient
     Public Function UnitMaster_Update(AuthToken As String, pUnitMaster As UnitMaster) As CoreResponse Implements ICoreService.UnitMaster_Update
         UnitMaster_Update = Me.Channel.UnitMaster_Update(AuthToken, pUnitMaster)
     End Function
-    ''' <summary>
-    ''' The value named OutboundUnit is passed on as the only lookup argument of
-    ''' UnitMaster_GetByInboundUnit.
-    ''' </summary>
-    Public Function UnitMaster_GetByInboundUnit(AuthToken As String, OutboundUnit As Long) As CoreUnitMasterResponse Implements ICoreService.UnitMaster_GetByInboundUnit
-        UnitMaster_GetByInboundUnit = Me.Channel.UnitMaster_GetByInboundUnit(AuthToken, OutboundUnit)
+    Public Function UnitMaster_GetByInboundUnit(AuthToken As String, InboundUnit As Long) As CoreUnitMasterResponse Implements ICoreService.UnitMaster_GetByInboundUnit
+        UnitMaster_GetByInboundUnit = Me.Channel.UnitMaster_GetByInboundUnit(AuthToken, InboundUnit)
     End Function
     ''' <summary>
     ''' Arguments go through in the order declared, OutboundUnit before InboundUnit. Swapping them
