@@ -11,7 +11,7 @@ mono stubs/CoreService/bin/Debug/net48/CoreService.exe </dev/null & core=$!
 mono stubs/ZebraPrinter/bin/Debug/net48/ZebraPrinter.exe </dev/null & printer=$!
 trap 'kill $core $printer' EXIT
 sleep 2
-cd 001_GalriTecVelvalinUnitTreeViewer/src/bin/Debug/net48
+cd GalriTecVelvalinUnitTreeViewer/src/bin/Debug/net48
 if [ -n "${DISPLAY:-}" ]; then
   LD_PRELOAD="$shim" mono GalriTecVelvalinUnitTreeViewer.exe
 else
